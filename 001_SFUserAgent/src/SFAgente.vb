@@ -40,18 +40,21 @@ Public Class SFAgente
 
     ''' <summary>
     ''' GetChanges returns Nothing when a table has no edits, so no Update is sent. Servers are
-    ''' saved before Registro.
+    ''' saved before Registro. Saved edits are accepted, so that the next save does not send them
+    ''' again.
     ''' </summary>
     Public Sub Actualizar_Tablas()
         Dim lctTB As System.Data.DataTable
         lctTB = oSE_DT.GetChanges
         If Not lctTB Is Nothing Then
             oSE_TA.Update(lctTB)
+            oSE_DT.AcceptChanges()
         End If
 
         lctTB = oRE_DT.GetChanges
         If Not lctTB Is Nothing Then
             oRE_TA.Update(lctTB)
+            oRE_DT.AcceptChanges()
         End If
     End Sub
 
@@ -72,6 +75,9 @@ Public Class SFAgente
 
     Private Sub Cargar_Servers()
         ''Servers
+        ' Bound anew on each load: Mono's grid, with its new-row line, loses the last row when
+        ' the table under it is cleared and refilled.
+        dgServers.DataSource = Nothing
         oSE_TA.Fill(oSE_DT)
         dgServers.DataSource = oSE_DT
         Dim oCol As DataGridViewColumn
