@@ -108,6 +108,9 @@ Public Class AgenteTests
         Assert.Equal("No Instalado", oAgente.EST_SVC.Text)
         Assert.True(oAgente.btInstalar.Visible)
         Assert.False(oAgente.btSVC_Start.Enabled)
+        Dim oRespuesta As Timer = Responder_MsgBox("OK")
+        oAgente.btInstalar.PerformClick()
+        Assert.False(oRespuesta.Enabled)
 
         Instalar_Servicio("Stopped")
         Assert.True(Esperar(Function() oAgente.EST_SVC.Text = "Stopped" AndAlso Not oAgente.btInstalar.Visible AndAlso oAgente.btSVC_Start.Enabled))

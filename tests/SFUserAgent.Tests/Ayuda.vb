@@ -69,8 +69,8 @@ Module Ayuda
         Origen.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(Origen, {e})
     End Sub
 
-    ''' <summary>Answers the next message box with the button whose text is given.</summary>
-    Public Sub Responder_MsgBox(ByVal Boton As String)
+    ''' <summary>Answers the next message box with the button whose text is given; the timer stops then.</summary>
+    Public Function Responder_MsgBox(ByVal Boton As String) As Timer
         Dim oTimer As New Timer With {.Interval = 100}
         AddHandler oTimer.Tick, Sub()
                                     For Each oForm As Form In Application.OpenForms
@@ -84,5 +84,6 @@ Module Ayuda
                                     Next
                                 End Sub
         oTimer.Start()
-    End Sub
+        Return oTimer
+    End Function
 End Module
