@@ -71,7 +71,9 @@ Public Class AgenteTests
         oAgente.btOK.PerformClick()
         Assert.False(oAgente.Visible)
         Assert.Equal("SF - Nueva: \\SRV01\GES", oAgente.NotifyIcon1.Text)
-        Assert.Equal("Nueva", Servers().Rows(0)("Descripcion"))
+        Dim oLeidos As New MSG_System_Coll
+        oLeidos.Leer_Datos()
+        Assert.Equal("Nueva", oLeidos(0).System_Descr)
 
         oAgente.Mostrar()
         oAgente.Close()
