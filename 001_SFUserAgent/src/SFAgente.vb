@@ -180,9 +180,8 @@ Public Class SFAgente
 
     Public Sub Mostrar_MSG()
 
-        ' On .NET Framework NotifyIcon.Text accepts at most 63 characters. Longer names make this
-        ' assignment throw.
-        NotifyIcon1.Text = "SF - " & oMSG.System_Descr & ": \\" & oMSG.System_Name & "\" & oMSG.System
+        ' NotifyIcon.Text accepts at most 63 characters, so longer names are cut to fit.
+        NotifyIcon1.Text = Strings.Left("SF - " & oMSG.System_Descr & ": \\" & oMSG.System_Name & "\" & oMSG.System, 63)
 
     End Sub
 

@@ -76,6 +76,11 @@ Public Class AgenteTests
         Assert.Equal("Nueva", oLeidos(0).System_Descr)
 
         oAgente.Mostrar()
+        oAgente.oMSGS(0).System_Descr = "Departamento de Gestion Comercial, Contable y Financiera"
+        oAgente.btOK.PerformClick()
+        Assert.Equal("SF - Departamento de Gestion Comercial, Contable y Financiera: \\SRV01\GES".Substring(0, 63), oAgente.NotifyIcon1.Text)
+
+        oAgente.Mostrar()
         oAgente.Close()
         Assert.False(oAgente.Visible)
         Assert.False(oAgente.IsDisposed)
