@@ -342,7 +342,7 @@ Public Class SFAgente
 
     End Sub
 
-    Private Sub Button1_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btConfiguracion.Click
+    Private Sub btConfiguracion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btConfiguracion.Click
         Dim mConfig As New Configuracion
         mConfig.ShowDialog(Me)
         ' Config is reloaded after the modal dialog returns, whatever its result.
