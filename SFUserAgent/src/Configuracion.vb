@@ -20,7 +20,7 @@ Public Class Configuracion
             oCE_DT.AddConfigRow(oCE_RW)
             oCE_TA.Update(oCE_DT)
         Else
-            oCE_TA.Update(CType(oCE_RW, DataRow))
+            oCE_TA.Update(oCE_RW)
         End If
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK

@@ -278,7 +278,7 @@ Public Class SFAgente
         Dim SRV_State As String = If(SFSVC.svc_present, SFSVC.svc_Estado.ToString, "No Instalado")
 
 
-        SetText(SRV_State.ToString, EST_SVC)
+        SetText(SRV_State, EST_SVC)
         ' Start is enabled only when Stopped, and Stop only when Running. "No Instalado" matches
         ' neither, so both are disabled.
         SetEnabled(SRV_State = ServiceProcess.ServiceControllerStatus.Stopped.ToString, btSVC_Start)
